@@ -1,5 +1,3 @@
-Imports Export_POS_B
-
 Public Class ExportTests
     Implements IDisposable
 
@@ -13,21 +11,6 @@ Public Class ExportTests
     Public Sub Dispose() Implements IDisposable.Dispose
         frm.Close()
     End Sub
-
-    ''' <summary>A 256-byte record: the head from byte 1, then pairs of a byte number and a value
-    ''' (text as ASCII; Integer, Short or Byte as a little-endian number).</summary>
-    Private Shared Function Rec(head As String, ParamArray fields() As Object) As Byte()
-        Dim b(255) As Byte
-        fields = {1, head}.Concat(fields).ToArray
-        For i = 0 To fields.Length - 1 Step 2
-            Dim v = fields(i + 1)
-            Dim bytes As Byte() = If(TypeOf v Is String, Text.Encoding.ASCII.GetBytes(v),
-                                  If(TypeOf v Is Short, BitConverter.GetBytes(CShort(v)),
-                                  If(TypeOf v Is Byte, {CByte(v)}, BitConverter.GetBytes(CInt(v)))))
-            Array.Copy(bytes, 0, b, fields(i) - 1, bytes.Length)
-        Next
-        Return b
-    End Function
 
     ''' <summary>Ten keys of 4 bytes for each of five rows, from byte 23.</summary>
     Private Shared Function Keys(ParamArray values() As Integer) As Object()

@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ''' <summary>
 ''' Drives the forms as a person does: each modal window that opens while a click runs is
 ''' answered by the next handler, and the text of each message box is kept.
@@ -13,7 +11,7 @@ Friend Module Ui
         AddHandler timer.Tick, Sub()
                                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
                                        If f IsNot main AndAlso f.Visible AndAlso n < handlers.Length Then
-                                           Dim text = f.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                                           Dim text = f.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                                            If text IsNot Nothing Then texts.Add(text.GetValue(f))
                                            n += 1
                                            handlers(n - 1)(f)
@@ -37,10 +35,25 @@ Friend Module Ui
     ''' <summary>In the folder dialog, picks the folder and clicks OK.</summary>
     Friend Function ChooseFolder(path As String) As Action(Of Form)
         Return Sub(f)
-                   Dim dialog As FolderBrowserDialog = f.GetType.GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
+                   Dim dialog As FolderBrowserDialog = f.GetType.GetField("owner", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)
                    dialog.SelectedPath = path
                    f.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick()
                End Sub
+    End Function
+
+    ''' <summary>A 256-byte record: the head from byte 1, then pairs of a byte number (from 1)
+    ''' and a value: text as ASCII; Integer, Short or Byte as a little-endian number.</summary>
+    Friend Function Rec(head As String, ParamArray fields() As Object) As Byte()
+        Dim b(255) As Byte
+        fields = {1, head}.Concat(fields).ToArray
+        For i = 0 To fields.Length - 1 Step 2
+            Dim v = fields(i + 1)
+            Dim bytes As Byte() = If(TypeOf v Is String, Text.Encoding.ASCII.GetBytes(v),
+                                  If(TypeOf v Is Short, BitConverter.GetBytes(CShort(v)),
+                                  If(TypeOf v Is Byte, {CByte(v)}, BitConverter.GetBytes(CInt(v)))))
+            Array.Copy(bytes, 0, b, fields(i) - 1, bytes.Length)
+        Next
+        Return b
     End Function
 
     ''' <summary>A new temporary folder, made the working folder.</summary>

@@ -362,7 +362,7 @@ Public Class InterfaceGcRw
                 If dtHaData.Rows.Count > 1 Then
                     strRules = CType(dtHaData.Rows(1)(1), String)
                 Else
-                    strRules = StrDup(468, Chr(20))
+                    strRules = String.Join("", Enumerable.Repeat("20", 234))
                 End If
 
 
