@@ -138,12 +138,20 @@ Public Class EnlaceTests
     End Sub
 
     <Fact>
-    Sub GiftcardWithoutSkuDatabaseShowsZeros()
+    Sub WithoutSkuDatabaseEveryReadShowsZerosAndBlanks()
         frm.TxbSKUSvr.Text = StartServer(withSku:=False)
         frm.TxbCard.Text = Card
+        frm.TxbNum.Text = Account
+        frm.BtnRwLeer.PerformClick()
+        frm.BtnHaLeer.PerformClick()
+        frm.Button1.PerformClick()
+        Assert.Equal({"", 0D.ToString("N2"), ""}, {frm.TxbD01.Text, frm.TxbSaldoRw.Text, frm.TxbHaNombre.Text})
+        Assert.False(IO.File.Exists(IO.Path.Combine(dir, "Clientes.csv")))
+
         frm.BtnGcLeer.PerformClick()
         Assert.Equal({0D.ToString("N2"), 0D.ToString("N2"), ""}, {frm.TxbSaldoGc.Text, frm.TxbSaldoAnt.Text, frm.TxbNumGc.Text})
         Assert.Equal(0, frm.DGVGcMovs.Rows.Count)
+        Assert.Equal({"inf", "mov"}, New InterfaceGcRw().GetGCData(Card).Tables.Cast(Of DataTable).Select(Function(t) t.TableName))
     End Sub
 
 End Class

@@ -28,6 +28,8 @@ Public Class InterfaceGcRw
 
         'Abort if no SKU database
         If Not (Vars.CheckDatabaseExists("SKU")) Then
+            dsGcData.Tables.Add(dtGCInf)
+            dsGcData.Tables.Add(dtGCMov)
             Return dsGcData
         End If
 
@@ -182,7 +184,7 @@ Public Class InterfaceGcRw
 
             'Abort if no SKU database
             If Not (Vars.CheckDatabaseExists("SKU")) Then
-                Return dsGcData
+                Exit Try
             End If
 
             Vars.mStrSKUConn = "Server= " & Vars.mStrSKUServer & " ;uid=sa;pwd=YOUR_PASSWORD;database=SKU;Connection Timeout=30"
@@ -223,7 +225,7 @@ Public Class InterfaceGcRw
                     strCust = Vars.HexToStr(CType(dtRwData.Rows(0)(1), String))
 
                     'Registros 2 y 3: Puntos
-                    strData = CType(dtRwData.Rows(1)(1), String)
+                    strData = If(dtRwData.Rows.Count > 1, CType(dtRwData.Rows(1)(1), String), "")
                     Try
                         ' The first 8 hex characters of row 1 hold accumulated points and the next
                         ' 8 hold redeemed points, both in hundredths.
@@ -323,7 +325,7 @@ Public Class InterfaceGcRw
 
             'Abort if no SKU database
             If Not (Vars.CheckDatabaseExists("SKU")) Then
-                Return dsGcData
+                Exit Try
             End If
 
             Vars.mStrSKUConn = "Server= " & Vars.mStrSKUServer & " ;uid=sa;pwd=YOUR_PASSWORD;database=SKU;Connection Timeout=30"
@@ -404,7 +406,7 @@ Public Class InterfaceGcRw
 
             'Abort if no SKU database
             If Not (Vars.CheckDatabaseExists("SKU")) Then
-                Return dsGcData
+                Exit Try
             End If
 
             Vars.mStrSKUConn = "Server= " & Vars.mStrSKUServer & " ;uid=sa;pwd=YOUR_PASSWORD;database=SKU;Connection Timeout=30"
