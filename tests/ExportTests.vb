@@ -106,6 +106,19 @@ Public Class ExportTests
     End Sub
 
     <Fact>
+    Sub PresetThatCannotBeWrittenIsReportedBeforeCompletion()
+        Load(PosB())
+        Dim outDir = IO.Directory.CreateDirectory(IO.Path.Combine(dir, "Salida")).FullName
+        IO.Directory.CreateDirectory(IO.Path.Combine(outDir, "Preset09_.csv"))
+        frm.ChkListSource.SetItemChecked(frm.ChkListSource.Items.IndexOf("Tableros - 2 Registros"), True)
+        Dim texts = Answer(frm, Sub() frm.BtnExport.PerformClick(), ChooseFolder(outDir), AddressOf Ok, AddressOf Ok)
+        Assert.Equal(2, texts.Count)
+        Assert.StartsWith("SavePresets - ", texts(0))
+        Assert.StartsWith("Proceso Completado!", texts(1))
+        Assert.True(IO.File.Exists(IO.Path.Combine(outDir, "Preset07_Bebidas.csv")))
+    End Sub
+
+    <Fact>
     Sub CancellingTheFolderDialogWritesNothing()
         Load(PosB())
         frm.ChkListSource.SetItemChecked(1, True)

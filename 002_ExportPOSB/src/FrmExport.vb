@@ -470,6 +470,7 @@ Public Class FrmExport
                 stPreset = strPath & "\" & stPreset
                 DataTable_To_Text(dt, stPreset, False, ",")
             Catch ex As Exception
+                MsgBox("SavePresets - " + ex.Message)
             End Try
         Next
     End Sub
