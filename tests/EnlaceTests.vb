@@ -115,7 +115,7 @@ Public Class EnlaceTests
 
     <Fact>
     Sub CrearCsvWritesEveryHouseAccount()
-        frm.Button1.PerformClick()
+        frm.BtnHaCsv.PerformClick()
         Assert.Equal({"     1,6865550100,Ferreteria Norte        ,Calle 5 No 20           ,Mexicali                ,6865550199      ," &
                       "compras@ferreteria.example              ,Credito 30 dias         ,Cliente desde 2020      ",
                       "     2,6865550200,Taller Sur              ,Calle 9                 ,Tijuana                 ,6645550100      ," &
@@ -144,7 +144,7 @@ Public Class EnlaceTests
         frm.TxbNum.Text = Account
         frm.BtnRwLeer.PerformClick()
         frm.BtnHaLeer.PerformClick()
-        frm.Button1.PerformClick()
+        frm.BtnHaCsv.PerformClick()
         Assert.Equal({"", 0D.ToString("N2"), ""}, {frm.TxbD01.Text, frm.TxbSaldoRw.Text, frm.TxbHaNombre.Text})
         Assert.False(IO.File.Exists(IO.Path.Combine(dir, "Clientes.csv")))
 

@@ -73,7 +73,7 @@ Partial Class FrmArgus_Pdv
         Me.TxbD01 = New System.Windows.Forms.TextBox()
         Me.BtnRwLeer = New System.Windows.Forms.Button()
         Me.GroupBox3 = New System.Windows.Forms.GroupBox()
-        Me.Button1 = New System.Windows.Forms.Button()
+        Me.BtnHaCsv = New System.Windows.Forms.Button()
         Me.Label27 = New System.Windows.Forms.Label()
         Me.TxbHaInfo2 = New System.Windows.Forms.TextBox()
         Me.Label28 = New System.Windows.Forms.Label()
@@ -570,7 +570,7 @@ Partial Class FrmArgus_Pdv
         'GroupBox3
         '
         Me.GroupBox3.Controls.Add(Me.TxbLada)
-        Me.GroupBox3.Controls.Add(Me.Button1)
+        Me.GroupBox3.Controls.Add(Me.BtnHaCsv)
         Me.GroupBox3.Controls.Add(Me.Label27)
         Me.GroupBox3.Controls.Add(Me.TxbHaInfo2)
         Me.GroupBox3.Controls.Add(Me.Label28)
@@ -595,14 +595,14 @@ Partial Class FrmArgus_Pdv
         Me.GroupBox3.TabStop = False
         Me.GroupBox3.Text = "HouseAccounts"
         '
-        'Button1
+        'BtnHaCsv
         '
-        Me.Button1.Location = New System.Drawing.Point(585, 16)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(75, 23)
-        Me.Button1.TabIndex = 49
-        Me.Button1.Text = "Crear Csv"
-        Me.Button1.UseVisualStyleBackColor = True
+        Me.BtnHaCsv.Location = New System.Drawing.Point(585, 16)
+        Me.BtnHaCsv.Name = "BtnHaCsv"
+        Me.BtnHaCsv.Size = New System.Drawing.Size(75, 23)
+        Me.BtnHaCsv.TabIndex = 49
+        Me.BtnHaCsv.Text = "Crear Csv"
+        Me.BtnHaCsv.UseVisualStyleBackColor = True
         '
         'Label27
         '
@@ -855,6 +855,6 @@ Partial Class FrmArgus_Pdv
     Friend WithEvents TxbNumGc As TextBox
     Friend WithEvents Label30 As Label
     Friend WithEvents TxbD00 As TextBox
-    Friend WithEvents Button1 As Button
+    Friend WithEvents BtnHaCsv As Button
     Friend WithEvents TxbLada As TextBox
 End Class

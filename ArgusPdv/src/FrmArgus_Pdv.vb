@@ -213,7 +213,7 @@ Public Class FrmArgus_Pdv
         dgv.AutoResizeColumns()
     End Sub
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+    Private Sub BtnHaCsv_Click(sender As Object, e As EventArgs) Handles BtnHaCsv.Click
         Dim mDs As DataSet
         Dim mDtInf As DataTable
         mDtInf = New DataTable

@@ -446,8 +446,8 @@ Public Class InterfaceGcRw
                 ' assumes SKU_INDEX stores the id in a 16-character field.
                 Dim strKey As String = "16" & strId.PadRight(16, " ") & "0001"
                 Dim strRules As String
-                If Vars.idxHaData.TryGetValue(strKey, Vars.rwPlu) Then
-                    strRules = CType(Vars.rwPlu(1), String)
+                If Vars.idxHaData.TryGetValue(strKey, Vars.rwHaData) Then
+                    strRules = CType(Vars.rwHaData(1), String)
                 Else
                     ' This is 234 hex pairs of 20 (ASCII space), 468 hex characters in all, used
                     ' when an account has no rules record.

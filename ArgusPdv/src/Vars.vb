@@ -6,7 +6,7 @@ Public Module Vars
     Public mStrSKUServer As String
     Public mStrSKUConn As String
     Public idxHaData As Dictionary(Of String, DataRow)
-    Public rwPlu As DataRow
+    Public rwHaData As DataRow
 
     ''' <summary>
     ''' Each pair of hex digits becomes the character of that code: "3138" gives "18".
