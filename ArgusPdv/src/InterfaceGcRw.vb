@@ -82,7 +82,7 @@ Public Class InterfaceGcRw
             For Each dr In dtGCData.Rows
 
                 'Saldo disponible
-                strDat = CType(dr(1), String)
+                strDat = dr(1)
                 ' This is a 4-byte field (8 hex characters). The amount is stored in cents: a
                 ' decoded 12550 becomes 125.50. A failed TryParse leaves 0.
                 strDat = strDat.Substring(56, 8)
@@ -92,7 +92,7 @@ Public Class InterfaceGcRw
                 decSal = decVal
 
                 'Saldo previo 
-                strDat = CType(dr(1), String)
+                strDat = dr(1)
                 strDat = strDat.Substring(64, 8)
                 strDat = Vars.ConvertPOSRHextoDec(strDat, 4)
                 Decimal.TryParse(strDat, decVal)
@@ -100,7 +100,7 @@ Public Class InterfaceGcRw
                 decPrev = decVal
 
                 'Ult acredito
-                strDat = CType(dr(1), String)
+                strDat = dr(1)
                 strDat = strDat.Substring(72, 8)
                 strDat = Vars.ConvertPOSRHextoDec(strDat, 4)
                 Decimal.TryParse(strDat, decVal)
@@ -108,7 +108,7 @@ Public Class InterfaceGcRw
                 decLast = decVal
 
                 'Saldo efectivo
-                strDat = CType(dr(1), String)
+                strDat = dr(1)
                 strDat = strDat.Substring(80, 8)
                 strDat = Vars.ConvertPOSRHextoDec(strDat, 4)
                 Decimal.TryParse(strDat, decVal)
@@ -116,7 +116,7 @@ Public Class InterfaceGcRw
                 decOut = decVal
 
                 'Fecha de compra
-                strDat = CType(dr(1), String)
+                strDat = dr(1)
                 ' Characters 3-4, 5-6 and 7-8 of the decoded value are used as year, month and
                 ' day, so "xx250315" gives year 25, month 3, day 15. A decoded value shorter than
                 ' 8 characters throws here. The outer Catch then drops this card's info row and
@@ -141,7 +141,7 @@ Public Class InterfaceGcRw
                 ' throws, losing only that slot.
                 For offset As Integer = 88 To 472 Step 16
                     Try
-                        strDat = CType(dr(1), String)
+                        strDat = dr(1)
                         strDat = strDat.Substring(offset, 16)
                         'manejamos el error al convertir la fecha
                         Dim pRec As String = Vars.ConvertPOSRHextoDec(strDat.Substring(0, 8), 4)
@@ -222,10 +222,10 @@ Public Class InterfaceGcRw
                     'registro 1: Datos. obtener los datos en ascii
                     Dim strCust As String
                     ' Row 0 is decoded from hex to text and read as fixed-width fields.
-                    strCust = Vars.HexToStr(CType(dtRwData.Rows(0)(1), String))
+                    strCust = Vars.HexToStr(dtRwData.Rows(0)(1))
 
                     'Registros 2 y 3: Puntos
-                    strData = If(dtRwData.Rows.Count > 1, CType(dtRwData.Rows(1)(1), String), "")
+                    strData = If(dtRwData.Rows.Count > 1, dtRwData.Rows(1)(1), "")
                     Try
                         ' The first 8 hex characters of row 1 hold accumulated points and the next
                         ' 8 hold redeemed points, both in hundredths.
@@ -270,7 +270,7 @@ Public Class InterfaceGcRw
                 'Registros del transaccional
                 Try
                     Dim pRec As String
-                    strData = CType(dtRwData.Rows(1)(1), String)
+                    strData = dtRwData.Rows(1)(1)
 
                     pRec = Vars.ConvertPOSRHextoDec(strData.Substring(0, 8).Substring(0, 8), 4)
                     pRec = Vars.ConvertPOSRHextoDec(strData.Substring(8, 8).Substring(0, 8), 4)
@@ -359,10 +359,10 @@ Public Class InterfaceGcRw
 
                 ' This relies on ORDER BY placing the customer record before the 0001 rules
                 ' record.
-                strCust = Vars.HexToStr(CType(dtHaData.Rows(0)(1), String))
+                strCust = Vars.HexToStr(dtHaData.Rows(0)(1))
 
                 If dtHaData.Rows.Count > 1 Then
-                    strRules = CType(dtHaData.Rows(1)(1), String)
+                    strRules = dtHaData.Rows(1)(1)
                 Else
                     strRules = String.Join("", Enumerable.Repeat("20", 234))
                 End If
@@ -438,7 +438,7 @@ Public Class InterfaceGcRw
 
             For Each qRow As DataRow In dtNew.Rows
 
-                Dim strId As String = CType(qRow(0), String)
+                Dim strId As String = qRow(0)
                 ' This drops the "16" prefix and the trailing spaces, leaving the bare account id.
                 strId = strId.Substring(2).Trim
 
@@ -447,14 +447,14 @@ Public Class InterfaceGcRw
                 Dim strKey As String = "16" & strId.PadRight(16, " ") & "0001"
                 Dim strRules As String
                 If Vars.idxHaData.TryGetValue(strKey, Vars.rwHaData) Then
-                    strRules = CType(Vars.rwHaData(1), String)
+                    strRules = Vars.rwHaData(1)
                 Else
                     ' This is 234 hex pairs of 20 (ASCII space), 468 hex characters in all, used
                     ' when an account has no rules record.
                     strRules = String.Join("", Enumerable.Repeat("20", 234))
                 End If
 
-                Dim strCust As String = Vars.HexToStr(CType(qRow(1), String))
+                Dim strCust As String = Vars.HexToStr(qRow(1))
                 strRules = Vars.HexToStr(strRules)
 
                 'Guardar info personal y puntos

@@ -173,7 +173,7 @@ Public Class FrmExport
         DGVSourcePlus.DataSource = Nothing
         If dt.Rows.Count > 0 Then
             ' Rows are shown ordered by the first column.
-            dt.DefaultView.Sort = dt.Columns(0).ColumnName.ToString & " ASC"
+            dt.DefaultView.Sort = dt.Columns(0).ColumnName & " ASC"
             dt = dt.DefaultView.ToTable
         End If
         FormatoDataGridView(dgv, False, True)
@@ -226,9 +226,9 @@ Public Class FrmExport
             End If
             If pTax = "" Then pTax = "0"
             pTax = pTax.PadRight(2, " "c)
-            pPrice1 = CStr(ConvertPOSRHextoDec(LeerPOStringHex(strP, 123, 4), 4, False)).PadRight(8, " "c)
-            pPrice2 = CStr(ConvertPOSRHextoDec(LeerPOStringHex(strP, 127, 4), 4, False)).PadRight(8, " "c)
-            pPrice3 = CStr(ConvertPOSRHextoDec(LeerPOStringHex(strP, 131, 4), 4, False)).PadRight(8, " "c)
+            pPrice1 = ConvertPOSRHextoDec(LeerPOStringHex(strP, 123, 4), 4, False).PadRight(8, " "c)
+            pPrice2 = ConvertPOSRHextoDec(LeerPOStringHex(strP, 127, 4), 4, False).PadRight(8, " "c)
+            pPrice3 = ConvertPOSRHextoDec(LeerPOStringHex(strP, 131, 4), 4, False).PadRight(8, " "c)
             pDpto = ConvertPOSRHextoDec(LeerPOStringHex(strP, 73, 2), 4, False).PadRight(4, " ")
             Dim linea As DataRow
             linea = dtPOSSourcePlus.NewRow()
