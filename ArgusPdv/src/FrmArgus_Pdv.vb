@@ -84,8 +84,6 @@ Public Class FrmArgus_Pdv
 
         Dim mDtInf As DataTable
         Dim mDtMov As DataTable
-        mDtInf = New DataTable
-        mDtMov = New DataTable
 
         Vars.mStrSKUServer = TxbSKUSvr.Text     'el servidor de la BD
         mDs = GetSKUDbData.GetRwData(TxbCard.Text)
@@ -149,7 +147,6 @@ Public Class FrmArgus_Pdv
         Dim mStrRowData8 As New String(String.Empty)
 
         Dim mDtInf As DataTable
-        mDtInf = New DataTable
 
         Vars.mStrSKUServer = TxbSKUSvr.Text     'el servidor de la BD
         mDs = GetSKUDbData.GetHaData(TxbNum.Text)
@@ -216,7 +213,6 @@ Public Class FrmArgus_Pdv
     Private Sub BtnHaCsv_Click(sender As Object, e As EventArgs) Handles BtnHaCsv.Click
         Dim mDs As DataSet
         Dim mDtInf As DataTable
-        mDtInf = New DataTable
 
         Vars.mStrSKUServer = TxbSKUSvr.Text     'el servidor de la BD
         ' The area code box allows at most 3 characters. It is trimmed so stray spaces are not

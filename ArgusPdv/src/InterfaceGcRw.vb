@@ -272,8 +272,8 @@ Public Class InterfaceGcRw
                     Dim pRec As String
                     strData = dtRwData.Rows(1)(1)
 
-                    pRec = Vars.ConvertPOSRHextoDec(strData.Substring(0, 8).Substring(0, 8), 4)
-                    pRec = Vars.ConvertPOSRHextoDec(strData.Substring(8, 8).Substring(0, 8), 4)
+                    pRec = Vars.ConvertPOSRHextoDec(strData.Substring(0, 8), 4)
+                    pRec = Vars.ConvertPOSRHextoDec(strData.Substring(8, 8), 4)
 
                     ' There are 15 slots of 16 hex characters after the 16 characters holding the
                     ' points. The last slot needs a record of at least 256 hex characters.
@@ -494,8 +494,6 @@ Public Class InterfaceGcRw
         ' A DataTable can belong to only one DataSet. Fresh tables on every call keep Tables.Add
         ' from throwing on a second call and leave earlier results untouched.
         dsGcData = New DataSet
-        dtGCInf = New DataTable
-        dtGCMov = New DataTable
         dtGCData = New DataTable
 
         dtGCInf = New DataTable With {.TableName = "inf"}
@@ -521,8 +519,6 @@ Public Class InterfaceGcRw
     Private Sub PrepRwDataTables()
 
         dsRwData = New DataSet
-        dtRwInf = New DataTable
-        dtRwMov = New DataTable
         dtRwData = New DataTable
 
         dtRwInf = New DataTable With {.TableName = "inf"}
@@ -554,7 +550,6 @@ Public Class InterfaceGcRw
     Private Sub PrepHaDataTables()
 
         dsHaData = New DataSet
-        dtHaInf = New DataTable
         dtHaData = New DataTable
 
         dtHaInf = New DataTable With {.TableName = "inf"}

@@ -5,8 +5,6 @@ Imports Microsoft.Win32
 Public Class FrmExport
     Private intCountSrc As Integer
     Private stErrProvSource As String
-    Private dtn As String
-    Private posRec As Integer = 0
     Dim op As New FolderBrowserDialog
     Dim strPath As String
     Private idxPlus As Dictionary(Of String, DataRow)
@@ -46,9 +44,6 @@ Public Class FrmExport
             Try
                 Dim strTotal As String
                 Dim lngTam As Int32
-                Dim lngPos As Int32
-                Dim strLinea As String
-                Dim lngFin As Int32
                 Dim lngIni As Int32
                 Dim strSRC As String
                 Dim con As Integer = 0
@@ -359,8 +354,7 @@ Public Class FrmExport
             For Each clc In ChkListSource.CheckedItems
                 Select Case True
                     Case clc.ToString.StartsWith("PLU")
-                        Dim plus As New DataTable
-                        plus = dtPOSSourcePlus.Copy
+                        Dim plus As DataTable = dtPOSSourcePlus.Copy
 
                         ' Rec is removed from a copy, so the loaded table keeps it for the grid.
                         plus.Columns.Remove("Rec")
@@ -368,8 +362,7 @@ Public Class FrmExport
                     Case clc.ToString.StartsWith("Tab")
                         SavePresets()
                     Case clc.ToString.StartsWith("Emp")
-                        Dim emp As New DataTable
-                        emp = dtPOSSourceEmp.Copy
+                        Dim emp As DataTable = dtPOSSourceEmp.Copy
                         emp.Columns.Remove("Rec")
                         DataTable_To_Text(emp, strPath & "\CatalogoEmpleados.csv", False, ",")
                 End Select
