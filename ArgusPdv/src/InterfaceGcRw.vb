@@ -20,7 +20,6 @@ Public Class InterfaceGcRw
     Private dsHaData As New DataSet
     Private dtHaData As New DataTable
     Private dtHaInf As New DataTable
-    Private lstHA As New Dictionary(Of String, String)
 
     Public Function GetGCData(strCard As String) As DataSet
 

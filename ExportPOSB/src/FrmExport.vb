@@ -1,7 +1,4 @@
-Imports System.Data.OleDb
-Imports System.Runtime.InteropServices
 Imports System.IO
-Imports Microsoft.Win32
 Public Class FrmExport
     Private intCountSrc As Integer
     Private stErrProvSource As String
